@@ -1,0 +1,140 @@
+Imports System.Runtime.CompilerServices
+Imports System.Data.OleDb
+Imports System.Configuration
+Public Class ShopDetails
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If Not IsPostBack Then
+            If Request.Params("ID") = "" Then
+                Response.Redirect("ShopList.aspx")
+            End If
+
+            Dim GridViewCon As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
+            Dim cmSelect1 = New OleDbCommand("SELECT * FROM ShopCommentsView WHERE [Shop_fkID]=@f1", GridViewCon)
+            cmSelect1.CommandType = CommandType.Text
+            cmSelect1.Parameters.AddWithValue("@f1", Request.Params("ID"))
+
+            GridViewCon.Open()
+            Dim rdrImage As OleDbDataReader = cmSelect1.ExecuteReader
+            GridView2.DataSource = rdrImage
+            GridView2.DataBind()
+
+            Dim insertCmd As New OleDb.OleDbCommand("INSERT INTO ShopsViewed(Viewer, Shop_fkID) VALUES (@f1,@f2)", GridViewCon)
+            insertCmd.CommandType = CommandType.Text
+            insertCmd.Parameters.AddWithValue("@f1", User.Identity.Name)
+            insertCmd.Parameters.AddWithValue("@f2", Request.Params("ID"))
+            insertCmd.ExecuteNonQuery()
+        End If
+
+    End Sub
+
+    Protected Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+
+        '/* Picture Handling */
+        Dim myGUID As New Guid
+        myGUID = Guid.NewGuid
+
+        Dim myGUIDString As String
+        myGUIDString = myGUID.ToString
+
+        Dim myImageName As String
+        myImageName = myGUIDString & ".jpg"
+
+        If f_Picture.HasFile Then
+            f_Picture.SaveAs(Request.MapPath("~/Pictures") & "/" & myImageName)
+        End If
+
+        Dim GridViewCon As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
+
+        Dim insertCmd As New OleDb.OleDbCommand("Insert into ShopComments([UserName],[Comment_title],[Comment],[Glutenfree_rating],[Photo],[Price],[Availability],[Range],[Shop_fkID]) Values (@f1,@f2,@f3,@f4,@f5,@f6,@f7,@f8,@f9)", GridViewCon)
+        insertCmd.CommandType = CommandType.Text
+        insertCmd.Parameters.AddWithValue("@f1", User.Identity.Name)
+        insertCmd.Parameters.AddWithValue("@f2", tb_CommentTitle.Text)
+        insertCmd.Parameters.AddWithValue("@f3", tb_Comment.Text)
+        insertCmd.Parameters.AddWithValue("@f4", rbl_GFRating.SelectedValue)
+        insertCmd.Parameters.AddWithValue("@f5", "~/Pictures/" & myImageName)
+        insertCmd.Parameters.AddWithValue("@f6", rbl_PriceBracket.SelectedValue)
+        insertCmd.Parameters.AddWithValue("@f7", rbl_Availibility.SelectedValue)
+        insertCmd.Parameters.AddWithValue("@f8", rbl_Range.SelectedValue)
+        insertCmd.Parameters.AddWithValue("@f9", Request.Params("ID"))
+
+        GridViewCon.Open()
+        insertCmd.ExecuteNonQuery()
+
+        'Refresh Gridview
+        Dim cmSelect1 = New OleDbCommand("SELECT * FROM ShopCommentsView WHERE Shop_fkID=@f1", GridViewCon)
+        cmSelect1.CommandType = CommandType.Text
+        cmSelect1.Parameters.AddWithValue("@f1", Request.Params("ID"))
+
+        Dim rdrImage As OleDbDataReader = cmSelect1.ExecuteReader
+        GridView2.DataSource = rdrImage
+        GridView2.DataBind()
+
+        'Reset
+        tb_Comment.Text = ""
+        tb_CommentTitle.Text = ""
+        rbl_GFRating.SelectedValue = ""
+        rbl_PriceBracket.SelectedValue = ""
+        rbl_Availibility.SelectedValue = ""
+        rbl_Range.SelectedValue = ""
+
+    End Sub
+
+    Protected Sub btn_TagShop_Click(sender As Object, e As EventArgs) Handles btn_TagShop.Click
+
+        Dim GridViewCon As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
+        Dim insertCmd As String = "INSERT INTO ShopTagJunction([Shop_fkID],[Tag_fkID]) VALUES (@f1,@f2) "
+
+        GridViewCon.Open()
+
+        'Insertion of existing tags
+        For Each item As ListItem In cbl_ShopTag.Items
+            Dim addShopTag As OleDbCommand
+
+            If item.Selected = True Then
+                addShopTag = New OleDbCommand(insertCmd, GridViewCon)
+                addShopTag.CommandType = CommandType.Text
+                addShopTag.Parameters.AddWithValue("@f1", Request.Params("ID"))
+                addShopTag.Parameters.AddWithValue("@f2", item.Value)
+                addShopTag.ExecuteNonQuery()
+                item.Selected = False
+            End If
+        Next
+
+        'Creation and insertion of new tags
+        If tb_tags.Text = "" Then
+        Else
+            Dim arr_newTags() As String = tb_tags.Text.Split(","c)
+
+            'Make & insert tag
+            For Each newTag As String In arr_newTags
+
+                Dim insertCmd_NEW As String = "INSERT into Tags([Tag]) VALUES(@f1)"
+                Dim addTag As New OleDb.OleDbCommand(insertCmd_NEW, GridViewCon)
+                addTag.CommandType = CommandType.Text
+                addTag.Parameters.AddWithValue("@f1", newTag)
+                addTag.ExecuteNonQuery()
+
+                'Retrieve the ID of the new tag
+                Dim sConn = New OleDbCommand("SELECT TOP 1 ID from Tags ORDER BY ID DESC", GridViewCon)
+                Dim rdrImage As OleDbDataReader = sConn.ExecuteReader
+                rdrImage.Read()
+                Dim NewestTagID As Object = rdrImage.GetValue(0)
+
+                'Insert the new tag into junction by ID
+                Dim addShopTag As New OleDbCommand(insertCmd, GridViewCon)
+                addShopTag.CommandType = CommandType.Text
+                addShopTag.Parameters.AddWithValue("@f1", Request.Params("ID"))
+                addShopTag.Parameters.AddWithValue("@f2", NewestTagID)
+                addShopTag.ExecuteNonQuery()
+
+                tb_tags.Text = ""
+
+            Next
+        End If
+
+    End Sub
+
+
+End Class
