@@ -1,0 +1,71 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Http
+Imports System.Text.RegularExpressions
+Imports Xunit
+
+' The tests share one site and one database, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Uses the started site as a browser does: keeps cookies, follows redirects, and posts the
+''' current page's form back with its hidden fields, the given fields and files.
+''' </summary>
+Public Class Browser
+    Public Const Site As String = "http://127.0.0.1:8080/"
+    Private ReadOnly Client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer()})
+    Public Html As String
+    Public Url As Uri
+
+    Public Function Open(ByVal path As String) As String
+        Return Receive(Client.GetAsync(Site & path).Result)
+    End Function
+
+    ''' <summary>Fields and files are named by their control's ID: the end of the form field's name.</summary>
+    Public Function Post(ByVal fields As Object(,), Optional ByVal files As Object(,) = Nothing) As String
+        Dim form As New MultipartFormDataContent()
+        For Each m As Match In Regex.Matches(Html, "<input[^>]*type=""hidden""[^>]*>")
+            form.Add(New StringContent(Attribute(m.Value, "value")), Attribute(m.Value, "name"))
+        Next
+        For i As Integer = 0 To fields.GetUpperBound(0)
+            form.Add(New StringContent(CStr(fields(i, 1))), FieldName(CStr(fields(i, 0))))
+        Next
+        If files IsNot Nothing Then
+            For i As Integer = 0 To files.GetUpperBound(0)
+                form.Add(New ByteArrayContent(CType(files(i, 1), Byte())), FieldName(CStr(files(i, 0))), CStr(files(i, 2)))
+            Next
+        End If
+        Dim action As String = WebUtility.HtmlDecode(Regex.Match(Html, "<form[^>]*action=""([^""]*)""").Groups(1).Value)
+        Return Receive(Client.PostAsync(New Uri(Url, action), form).Result)
+    End Function
+
+    ''' <summary>Fires a postback link (javascript:__doPostBack) whose target ends with the given ID.</summary>
+    Public Function PostBack(ByVal id As String) As String
+        Dim target As String = Regex.Match(Html, "__doPostBack\(&#39;([^&]*\$" & id & ")&#39;").Groups(1).Value
+        Return Post({{"__EVENTTARGET", target}})
+    End Function
+
+    Private Function FieldName(ByVal id As String) As String
+        If id.StartsWith("__") Then Return id
+        Dim suffix As String = If(id.EndsWith(".x") OrElse id.EndsWith(".y"), id.Substring(id.Length - 2), "")
+        Dim m As Match = Regex.Match(Html, "name=""([^""]*\$" & Regex.Escape(id.Substring(0, id.Length - suffix.Length)) & ")""")
+        Assert.True(m.Success, "no form field " & id & " on " & Url.ToString())
+        Return m.Groups(1).Value & suffix
+    End Function
+
+    Private Shared Function Attribute(ByVal tag As String, ByVal name As String) As String
+        Return WebUtility.HtmlDecode(Regex.Match(tag, "\b" & name & "=""([^""]*)""").Groups(1).Value)
+    End Function
+
+    Private Function Receive(ByVal response As HttpResponseMessage) As String
+        Url = response.RequestMessage.RequestUri
+        Html = response.Content.ReadAsStringAsync().Result
+        Assert.True(response.IsSuccessStatusCode, Url.ToString() & " answered " & CInt(response.StatusCode) & ": " & Html)
+        Return Html
+    End Function
+
+    ''' <summary>The file that the site saved for an upload, read back through the site.</summary>
+    Public Function Download(ByVal appPath As String) As Byte()
+        Return Client.GetByteArrayAsync(Site & appPath.TrimStart("~"c, "/"c)).Result
+    End Function
+End Class
