@@ -12,7 +12,6 @@ Public Partial Class Profile
     End Sub
 
     Protected Sub btn_EditProfile_Click(sender As Object, e As EventArgs) Handles btn_EditProfile.Click
-
-
+        Response.Redirect("EditProfile.aspx")
     End Sub
 End Class

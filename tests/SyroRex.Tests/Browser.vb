@@ -23,12 +23,16 @@ Public Class Browser
 
     ''' <summary>Fields and files are named by their control's ID: the end of the form field's name.</summary>
     Public Function Post(ByVal fields As Object(,), Optional ByVal files As Object(,) = Nothing) As String
-        Dim form As New MultipartFormDataContent()
+        Dim values As New Dictionary(Of String, String)
         For Each m As Match In Regex.Matches(Html, "<input[^>]*type=""hidden""[^>]*>")
-            form.Add(New StringContent(Attribute(m.Value, "value")), Attribute(m.Value, "name"))
+            values(Attribute(m.Value, "name")) = Attribute(m.Value, "value")
         Next
         For i As Integer = 0 To fields.GetUpperBound(0)
-            form.Add(New StringContent(CStr(fields(i, 1))), FieldName(CStr(fields(i, 0))))
+            values(FieldName(CStr(fields(i, 0)))) = CStr(fields(i, 1))
+        Next
+        Dim form As New MultipartFormDataContent()
+        For Each field As KeyValuePair(Of String, String) In values
+            form.Add(New StringContent(field.Value), field.Key)
         Next
         If files IsNot Nothing Then
             For i As Integer = 0 To files.GetUpperBound(0)
@@ -41,7 +45,7 @@ Public Class Browser
 
     ''' <summary>Fires a postback link (javascript:__doPostBack) whose target ends with the given ID.</summary>
     Public Function PostBack(ByVal id As String) As String
-        Dim target As String = Regex.Match(Html, "__doPostBack\(&#39;([^&]*\$" & id & ")&#39;").Groups(1).Value
+        Dim target As String = Regex.Match(Html, "__doPostBack\(&#39;([^&]*\$" & id & "[^&]*)&#39;").Groups(1).Value
         Return Post({{"__EVENTTARGET", target}})
     End Function
 
@@ -62,6 +66,15 @@ Public Class Browser
         Html = response.Content.ReadAsStringAsync().Result
         Assert.True(response.IsSuccessStatusCode, Url.ToString() & " answered " & CInt(response.StatusCode) & ": " & Html)
         Return Html
+    End Function
+
+    ''' <summary>Registers a new member, who is then signed in on EditProfile.aspx; returns the name.</summary>
+    Public Function SignUp(Optional ByVal password As String = "secret!1") As String
+        Dim name As String = "m" & Guid.NewGuid().ToString("N").Substring(0, 12)
+        Open("Register.aspx")
+        Post({{"UserName", name}, {"Password", password}, {"ConfirmPassword", password}, {"Email", name & "@example.org"},
+              {"Question", "Gluten?"}, {"Answer", "No"}, {"StepNextButtonButton", "Create User"}})
+        Return name
     End Function
 
     ''' <summary>The file that the site saved for an upload, read back through the site.</summary>
