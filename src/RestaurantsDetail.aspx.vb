@@ -12,7 +12,7 @@ Public Class RestaurantsDetail
             ' A missing ID gives Nothing, which the VB string = treats as equal to "", so both
             ' cases redirect; Redirect ends the response, so nothing below runs.
             If Request.Params("ID") = "" Then
-                Response.Redirect("Restaurantlist.aspx")
+                Response.Redirect("Restaurants.aspx")
             End If
 
             Dim conn_GetComments As OleDbConnection = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)

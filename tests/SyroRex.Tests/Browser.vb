@@ -21,7 +21,7 @@ Public Class Browser
         Return Receive(Client.GetAsync(Site & path).Result)
     End Function
 
-    ''' <summary>Fields and files are named by their control's ID: the end of the form field's name.</summary>
+    ''' <summary>Fields and files are named by their control's ID (the end of the form field's name) or in full.</summary>
     Public Function Post(ByVal fields As Object(,), Optional ByVal files As Object(,) = Nothing) As String
         Dim values As New Dictionary(Of String, String)
         For Each m As Match In Regex.Matches(Html, "<input[^>]*type=""hidden""[^>]*>")
@@ -49,8 +49,15 @@ Public Class Browser
         Return Post({{"__EVENTTARGET", target}})
     End Function
 
+    ''' <summary>The form field name and value of the check box labelled with the given text.</summary>
+    Public Function CheckBox(ByVal label As String) As String()
+        Dim m As Match = Regex.Match(Html, "name=""([^""]*)"" value=""([^""]*)"" /><label[^>]*>" & Regex.Escape(label) & "<")
+        Assert.True(m.Success, "no check box " & label)
+        Return {m.Groups(1).Value, m.Groups(2).Value}
+    End Function
+
     Private Function FieldName(ByVal id As String) As String
-        If id.StartsWith("__") Then Return id
+        If id.StartsWith("__") OrElse id.Contains("$") Then Return id
         Dim suffix As String = If(id.EndsWith(".x") OrElse id.EndsWith(".y"), id.Substring(id.Length - 2), "")
         Dim m As Match = Regex.Match(Html, "name=""([^""]*\$" & Regex.Escape(id.Substring(0, id.Length - suffix.Length)) & ")""")
         Assert.True(m.Success, "no form field " & id & " on " & Url.ToString())
