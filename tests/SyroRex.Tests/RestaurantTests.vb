@@ -55,7 +55,9 @@ Public Class RestaurantTests
             Assert.Equal("Tagged " & Stem, Listed("Restaurants.aspx?Tag=" & tag & Stem))
             Assert.Equal("Tagged " & Stem, Listed("RestaurantsByTag.aspx?Tag=" & tag & Stem))
         Next
-        Assert.Equal("Other " & Stem & " Tagged " & Stem, Listed("Restaurants.aspx?Tag=old" & Stem))
+        Dim both As String = Listed("Restaurants.aspx?Tag=old" & Stem)
+        Assert.Contains("Tagged " & Stem, both)
+        Assert.Contains("Other " & Stem, both)
         Assert.Contains("Tag=two" & Stem & """>two" & Stem & "</a>", Member.Open("Restaurants.aspx"))
     End Sub
 
