@@ -2,13 +2,7 @@ Imports System.Text.RegularExpressions
 Imports Xunit
 
 Public Class RestaurantTests
-
-    Private ReadOnly Member As New Browser()
-    Private ReadOnly Stem As String = Guid.NewGuid().ToString("N").Substring(0, 8)
-
-    Public Sub New()
-        Member.SignUp()
-    End Sub
+    Inherits EntryTestBase
 
     ''' <summary>Adds a restaurant as the member and returns its ID, read off the list.</summary>
     Private Function Add(ByVal name As String, ByVal rating As Integer, Optional ByVal files As Object(,) = Nothing) As String
@@ -17,14 +11,6 @@ Public Class RestaurantTests
                      {"rbl_PriceBracket", "Medium"}, {"tb_URL", "http://example.org"}, {"btn_AddRestaurant", "Add restaurant"}}, files)
         Assert.EndsWith("/confirmation.aspx", Member.Url.AbsolutePath)
         Return Regex.Match(Member.Open("Restaurants.aspx"), "ID=(\d+)'>" & name & "<").Groups(1).Value
-    End Function
-
-    Private Function Listed(ByVal path As String) As String
-        Return Names(Member.Open(path))
-    End Function
-
-    Private Shared Function Names(ByVal html As String) As String
-        Return String.Join(" ", Regex.Matches(html, "Detail.aspx\?ID=\d+['""]>([^<]*)<").Select(Function(m) m.Groups(1).Value))
     End Function
 
     <Fact>
@@ -42,23 +28,8 @@ Public Class RestaurantTests
 
     <Fact>
     Public Sub CheckedAndNewTagsListTheRestaurantUnderThoseTagsOnly()
-        Dim tagged As String = Add("Tagged " & Stem, 3)
-        Dim other As String = Add("Other " & Stem, 3)
-        Member.Open("RestaurantsDetail.aspx?ID=" & other)
-        Member.Post({{"tb_tags", "old" & Stem}, {"Button1", "Tag"}})
-
-        Member.Open("RestaurantsDetail.aspx?ID=" & tagged)
-        Dim box As String() = Member.CheckBox("old" & Stem)
-        Member.Post({{"tb_tags", "new" & Stem & ",two" & Stem}, {"Button1", "Tag"}, {box(0), box(1)}})
-
-        For Each tag As String In {"new", "two"}
-            Assert.Equal("Tagged " & Stem, Listed("Restaurants.aspx?Tag=" & tag & Stem))
-            Assert.Equal("Tagged " & Stem, Listed("RestaurantsByTag.aspx?Tag=" & tag & Stem))
-        Next
-        Dim both As String = Listed("Restaurants.aspx?Tag=old" & Stem)
-        Assert.Contains("Tagged " & Stem, both)
-        Assert.Contains("Other " & Stem, both)
-        Assert.Contains("Tag=two" & Stem & """>two" & Stem & "</a>", Member.Open("Restaurants.aspx"))
+        AssertTagging("RestaurantsDetail.aspx", "Button1", "Restaurants.aspx", Add("Tagged " & Stem, 3), Add("Other " & Stem, 3))
+        Assert.Equal("Tagged " & Stem, Listed("RestaurantsByTag.aspx?Tag=new" & Stem, "RestaurantsDetail.aspx"))
     End Sub
 
     <Fact>
@@ -78,8 +49,8 @@ Public Class RestaurantTests
         Assert.Contains("Al<span class=highlight>pha</span> <span class=highlight>" & Stem & "</span>", Member.Html)
         Assert.DoesNotContain("Beta", Member.Html)
         Member.Post({{"btn_ClearSearch.x", "3"}, {"btn_ClearSearch.y", "3"}})
-        Assert.Contains("Alpha " & Stem, Names(Member.Html))
-        Assert.Contains("Beta " & Stem, Names(Member.Html))
+        Assert.Contains("Alpha " & Stem, Names(Member.Html, "RestaurantsDetail.aspx"))
+        Assert.Contains("Beta " & Stem, Names(Member.Html, "RestaurantsDetail.aspx"))
     End Sub
 
     <Fact>

@@ -2,13 +2,7 @@ Imports System.Text.RegularExpressions
 Imports Xunit
 
 Public Class ShopTests
-
-    Private ReadOnly Member As New Browser()
-    Private ReadOnly Stem As String = Guid.NewGuid().ToString("N").Substring(0, 8)
-
-    Public Sub New()
-        Member.SignUp()
-    End Sub
+    Inherits EntryTestBase
 
     ''' <summary>Adds a shop as the member and returns its ID, read off the list.</summary>
     Private Function Add(ByVal name As String, ByVal rating As Integer, Optional ByVal files As Object(,) = Nothing) As String
@@ -17,10 +11,6 @@ Public Class ShopTests
                      {"tb_URL", "http://example.org"}, {"btn_AddShop", "Add shop"}}, files)
         Assert.EndsWith("/confirmation.aspx", Member.Url.AbsolutePath)
         Return Regex.Match(Member.Open("ShopList.aspx"), "ID=(\d+)"">" & name & "<").Groups(1).Value
-    End Function
-
-    Private Function Listed(ByVal path As String) As String
-        Return String.Join(" ", Regex.Matches(Member.Open(path), "ShopDetails.aspx\?ID=\d+"">([^<]*)<").Select(Function(m) m.Groups(1).Value))
     End Function
 
     <Fact>
@@ -36,21 +26,7 @@ Public Class ShopTests
 
     <Fact>
     Public Sub CheckedAndNewTagsListTheShopUnderThoseTagsOnly()
-        Dim tagged As String = Add("Tagged " & Stem, 4)
-        Dim other As String = Add("Other " & Stem, 4)
-        Member.Open("ShopDetails.aspx?ID=" & other)
-        Member.Post({{"tb_tags", "old" & Stem}, {"btn_TagShop", "Tag"}})
-
-        Member.Open("ShopDetails.aspx?ID=" & tagged)
-        Dim box As String() = Member.CheckBox("old" & Stem)
-        Member.Post({{"tb_tags", "new" & Stem & ",two" & Stem}, {"btn_TagShop", "Tag"}, {box(0), box(1)}})
-
-        Assert.Equal("Tagged " & Stem, Listed("ShopList.aspx?Tag=new" & Stem))
-        Assert.Equal("Tagged " & Stem, Listed("ShopList.aspx?Tag=two" & Stem))
-        Dim both As String = Listed("ShopList.aspx?Tag=old" & Stem)
-        Assert.Contains("Tagged " & Stem, both)
-        Assert.Contains("Other " & Stem, both)
-        Assert.Contains("Tag=two" & Stem & """>two" & Stem & "</a>", Member.Html)
+        AssertTagging("ShopDetails.aspx", "btn_TagShop", "ShopList.aspx", Add("Tagged " & Stem, 3), Add("Other " & Stem, 3))
     End Sub
 
     <Fact>
