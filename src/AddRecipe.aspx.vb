@@ -30,11 +30,15 @@ Public Class AddRecipe
         cmd.Parameters.AddWithValue("@f1", tb_Title.Text)
         cmd.Parameters.AddWithValue("@f2", tb_Recipe.Text)
 
-        ' The app-relative path is stored whether or not a file was uploaded.
-        cmd.Parameters.AddWithValue("@f3", "~/Pictures/" + bilde)
+        ' The app-relative path is stored only when a file was uploaded.
+        cmd.Parameters.AddWithValue("@f3", If(f_Photo.HasFile, "~/Pictures/" + bilde, DBNull.Value))
         cmd.Parameters.AddWithValue("@f4", User.Identity.Name)
         myConnection.Open()
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            myConnection.Close()
+        End Try
         Response.Redirect("~/confirmation.aspx")
     End Sub
 End Class

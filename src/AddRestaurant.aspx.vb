@@ -24,12 +24,16 @@ Public Class AddRestaurant
         connr.Open()
 
 
-        Dim delete_q As String
-        delete_q = "DELETE from RestaurantRating WHERE Restaurant_fkID=@f1 AND Username=@f2"
-        Dim deleteCMD As New OleDbCommand(delete_q, connr)
-        deleteCMD.Parameters.AddWithValue("@f1", Request.Params("ID"))
-        deleteCMD.Parameters.AddWithValue("@f2", User.Identity.Name)
-        deleteCMD.ExecuteNonQuery()
+        ' The add form carries no ID, so adding a restaurant deletes no rating.
+        If Request.Params("ID") <> "" Then
+            Dim delete_q As String
+            delete_q = "DELETE from RestaurantRating WHERE Restaurant_fkID=@f1 AND Username=@f2"
+            Dim deleteCMD As New OleDbCommand(delete_q, connr)
+            deleteCMD.Parameters.AddWithValue("@f1", Request.Params("ID"))
+            deleteCMD.Parameters.AddWithValue("@f2", User.Identity.Name)
+            deleteCMD.ExecuteNonQuery()
+        End If
+        connr.Close()
 
         Dim Guid As New Guid()
 
@@ -58,10 +62,10 @@ Public Class AddRestaurant
         insertRest.Parameters.AddWithValue("@f1", tb_RestaurantName.Text)
         insertRest.Parameters.AddWithValue("@f2", tb_PostCode.Text)
         insertRest.Parameters.AddWithValue("@f3", tb_Description.Text)
-        ' The app-relative paths are stored even when no file was uploaded, so a stored path does
-        ' not prove the file exists.
-        insertRest.Parameters.AddWithValue("@f4", "~/Pictures/" + URLtoPhoto)
-        insertRest.Parameters.AddWithValue("@f5", "~/Menus/" + URLtoMenu)
+        ' The app-relative paths are stored only for the files that were uploaded; the others stay
+        ' empty.
+        insertRest.Parameters.AddWithValue("@f4", If(f_Picture.HasFile, "~/Pictures/" + URLtoPhoto, DBNull.Value))
+        insertRest.Parameters.AddWithValue("@f5", If(f_Menu.HasFile, "~/Menus/" + URLtoMenu, DBNull.Value))
         insertRest.Parameters.AddWithValue("@f6", r_Rating.CurrentRating)
         insertRest.Parameters.AddWithValue("@f7", tb_RestaurantLastReviewDate.Text)
         insertRest.Parameters.AddWithValue("@f8", rbl_PriceBracket.SelectedValue)
@@ -69,7 +73,11 @@ Public Class AddRestaurant
         insertRest.Parameters.AddWithValue("@f10", User.Identity.Name)
 
         conn_Restaurants.Open()
-        insertRest.ExecuteNonQuery()
+        Try
+            insertRest.ExecuteNonQuery()
+        Finally
+            conn_Restaurants.Close()
+        End Try
 
         Response.Redirect("~/confirmation.aspx")
 

@@ -41,7 +41,7 @@ Public Class AddShop
         insert_cmd.Parameters.AddWithValue("@f1", tb_ShopName.Text)
         insert_cmd.Parameters.AddWithValue("@f2", tb_PostCode.Text)
         insert_cmd.Parameters.AddWithValue("@f3", tb_Description.Text)
-        insert_cmd.Parameters.AddWithValue("@f4", "~/Pictures/" & Picture)
+        insert_cmd.Parameters.AddWithValue("@f4", If(f_Photo.HasFile, "~/Pictures/" & Picture, DBNull.Value))
         insert_cmd.Parameters.AddWithValue("@f5", rbl_Rating.SelectedValue)
         insert_cmd.Parameters.AddWithValue("@f6", tb_ShopLastReviewDate.Text)
         insert_cmd.Parameters.AddWithValue("@f7", tb_URL.Text)
@@ -50,7 +50,11 @@ Public Class AddShop
 
 
         connection.Open()
-        insert_cmd.ExecuteNonQuery()
+        Try
+            insert_cmd.ExecuteNonQuery()
+        Finally
+            connection.Close()
+        End Try
         ' Redirecting after the insert stops a browser refresh from posting it again.
         Response.Redirect("~/confirmation.aspx")
 

@@ -42,6 +42,8 @@ Public Class EditProfile
                 If IsDBNull(myreader("GlutenfreeSince")) = False Then tb_Glutenfreesince.Text = myreader("GlutenfreeSince")
 
             End If
+            myreader.Close()
+            cn.Close()
         End If
     End Sub
 
@@ -94,10 +96,13 @@ Public Class EditProfile
         cmd.Parameters.AddWithValue("@f9", User.Identity.Name)
 
         cn.Open()
-        cmd.ExecuteNonQuery()
-        cmd.Dispose()
-        cn.Close()
-        cn.Dispose()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
         'weiterleitung auf Profile seite
         Response.Redirect("Profile.aspx?UserName=" + User.Identity.Name)
 

@@ -19,6 +19,8 @@ Public Partial Class Forum
             ' still open.
             GridView1.DataSource = ds
             GridView1.DataBind()
+            ds.Close()
+            conn.Close()
         End If
     End Sub
 
@@ -48,6 +50,8 @@ Public Partial Class Forum
         ds = cmd2.ExecuteReader()
         GridView1.DataSource = ds
         GridView1.DataBind()
+        ds.Close()
+        conn.Close()
 
         ' The boxes are cleared after posting so they are ready for the next topic.
         tb_Comment.Text = ""

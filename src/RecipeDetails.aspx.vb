@@ -26,6 +26,7 @@ Public Class RecipeDetails
         reader = cmd.ExecuteReader()
         GridView2.DataSource = reader
         GridView2.DataBind()
+        reader.Close()
        
 
             ' Every first load adds a row, so repeat visits by the same user are logged each time.
@@ -35,6 +36,7 @@ Public Class RecipeDetails
             cmdVisited.Parameters.AddWithValue("@f1", User.Identity.Name)
             cmdVisited.Parameters.AddWithValue("@f2", Request.Params("ID"))
             cmdVisited.ExecuteNonQuery()
+            myConnection.Close()
 
         End If
     End Sub
@@ -62,6 +64,8 @@ Public Class RecipeDetails
         reader = selectCmd.ExecuteReader()
         GridView2.DataSource = reader
         GridView2.DataBind()
+        reader.Close()
+        myConnection.Close()
 
         ' Resetter tilbake til default
         tb_Comment.Text = ""
@@ -126,6 +130,7 @@ Public Class RecipeDetails
                 ' The insert just above means this query returns at least one row.
                 reader.Read()
                 Dim highestTagID As Object = reader.GetValue(0)
+                reader.Close()
 
                 'Setter inn ny relasjonen mellom tag og oppskriften brukeren viser for øyeblikket
                 Dim cmdJunc As OleDbCommand
@@ -139,6 +144,7 @@ Public Class RecipeDetails
             Next
 
         End If
+        myConnection.Close()
 
 
     End Sub

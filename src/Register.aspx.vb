@@ -26,7 +26,11 @@ Public Partial Class Register
         cmd.CommandType = System.Data.CommandType.Text
         ' OleDb binds parameters by position, so @f1 is only a label.
         cmd.Parameters.AddWithValue("@f1", RegisterUser.UserName)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            connCC.Close()
+        End Try
 
         ' Sends the new member straight to filling in the empty profile.
         Response.Redirect("EditProfile.aspx")

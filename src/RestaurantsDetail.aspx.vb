@@ -32,6 +32,7 @@ Public Class RestaurantsDetail
 
             GridView2.DataSource = dr
             GridView2.DataBind()
+            dr.Close()
 
             'Add to restaurantsviewed
 
@@ -45,6 +46,7 @@ Public Class RestaurantsDetail
             RestViewed.Parameters.AddWithValue("@f1", User.Identity.Name)
             RestViewed.Parameters.AddWithValue("@f2", Request.Params("ID"))
             RestViewed.ExecuteNonQuery()
+            conn_GetComments.Close()
 
         End If
     End Sub
@@ -78,27 +80,32 @@ Public Class RestaurantsDetail
         insertRestComment.Parameters.AddWithValue("@f4", rbl_FoodQuality.SelectedValue)
         insertRestComment.Parameters.AddWithValue("@f5", rbl_PriceBracket.SelectedValue)
         insertRestComment.Parameters.AddWithValue("@f6", rbl_Rating.SelectedValue)
-        insertRestComment.Parameters.AddWithValue("@f7", "~/Pictures/" + URLtoPhoto)
-        insertRestComment.Parameters.AddWithValue("@f8", "~/Menus/" + URLtoMenu)
+        insertRestComment.Parameters.AddWithValue("@f7", If(f_Picture.HasFile, "~/Pictures/" + URLtoPhoto, DBNull.Value))
+        insertRestComment.Parameters.AddWithValue("@f8", If(f_Menu.HasFile, "~/Menus/" + URLtoMenu, DBNull.Value))
         insertRestComment.Parameters.AddWithValue("@f9", Request.Params("ID"))
         insertRestComment.Parameters.AddWithValue("@f10", User.Identity.Name)
 
         conn_Comments.Open()
-        insertRestComment.ExecuteNonQuery()
+        Try
+            insertRestComment.ExecuteNonQuery()
 
-        'Connection to get existing comments
+            'Connection to get existing comments
 
-        Dim GetComments_q As String
-        ' Rebound after the insert so the grid shows the new comment without a fresh first load.
-        GetComments_q = "SELECT * FROM RestaurantComments WHERE Restaurant_fkID=@f1"
-        Dim GetCommentsCMD As New OleDbCommand(GetComments_q, conn_Comments)
-        GetCommentsCMD.CommandType = CommandType.Text
-        GetCommentsCMD.Parameters.AddWithValue("@f1", Request.Params("ID"))
+            Dim GetComments_q As String
+            ' Rebound after the insert so the grid shows the new comment without a fresh first load.
+            GetComments_q = "SELECT * FROM RestaurantComments WHERE Restaurant_fkID=@f1"
+            Dim GetCommentsCMD As New OleDbCommand(GetComments_q, conn_Comments)
+            GetCommentsCMD.CommandType = CommandType.Text
+            GetCommentsCMD.Parameters.AddWithValue("@f1", Request.Params("ID"))
 
-        Dim dr As OleDbDataReader = GetCommentsCMD.ExecuteReader
+            Dim dr As OleDbDataReader = GetCommentsCMD.ExecuteReader
 
-        GridView2.DataSource = dr
-        GridView2.DataBind()
+            GridView2.DataSource = dr
+            GridView2.DataBind()
+            dr.Close()
+        Finally
+            conn_Comments.Close()
+        End Try
 
         tb_Comment.Text = ""
         tb_CommentTitle.Text = ""
@@ -134,6 +141,7 @@ Public Class RestaurantsDetail
         Next
 
         If tb_tags.Text = "" Then
+            conn_tags.Close()
             Exit Sub
         End If
         ' Pieces are not trimmed: "gf, vegan" creates tags "gf" and " vegan", and ",," yields an
@@ -157,6 +165,7 @@ Public Class RestaurantsDetail
             dr_o = getCmd.ExecuteReader()
             dr_o.Read()
             Dim ob = dr_o.GetValue(0)
+            dr_o.Close()
 
             'Create the new junction
             Dim command_junc_enterd As OleDbCommand
@@ -168,6 +177,7 @@ Public Class RestaurantsDetail
             tb_tags.Text = ""
 
         Next
+        conn_tags.Close()
 
     End Sub
 End Class

@@ -19,12 +19,14 @@ Public Class ShopDetails
             Dim rdrImage As OleDbDataReader = cmSelect1.ExecuteReader
             GridView2.DataSource = rdrImage
             GridView2.DataBind()
+            rdrImage.Close()
 
             Dim insertCmd As New OleDb.OleDbCommand("INSERT INTO ShopsViewed(Viewer, Shop_fkID) VALUES (@f1,@f2)", GridViewCon)
             insertCmd.CommandType = CommandType.Text
             insertCmd.Parameters.AddWithValue("@f1", User.Identity.Name)
             insertCmd.Parameters.AddWithValue("@f2", Request.Params("ID"))
             insertCmd.ExecuteNonQuery()
+            GridViewCon.Close()
         End If
 
     End Sub
@@ -53,7 +55,7 @@ Public Class ShopDetails
         insertCmd.Parameters.AddWithValue("@f2", tb_CommentTitle.Text)
         insertCmd.Parameters.AddWithValue("@f3", tb_Comment.Text)
         insertCmd.Parameters.AddWithValue("@f4", rbl_GFRating.SelectedValue)
-        insertCmd.Parameters.AddWithValue("@f5", "~/Pictures/" & myImageName)
+        insertCmd.Parameters.AddWithValue("@f5", If(f_Picture.HasFile, "~/Pictures/" & myImageName, DBNull.Value))
         insertCmd.Parameters.AddWithValue("@f6", rbl_PriceBracket.SelectedValue)
         insertCmd.Parameters.AddWithValue("@f7", rbl_Availibility.SelectedValue)
         insertCmd.Parameters.AddWithValue("@f8", rbl_Range.SelectedValue)
@@ -70,6 +72,8 @@ Public Class ShopDetails
         Dim rdrImage As OleDbDataReader = cmSelect1.ExecuteReader
         GridView2.DataSource = rdrImage
         GridView2.DataBind()
+        rdrImage.Close()
+        GridViewCon.Close()
 
         'Reset
         tb_Comment.Text = ""
@@ -121,6 +125,7 @@ Public Class ShopDetails
                 Dim rdrImage As OleDbDataReader = sConn.ExecuteReader
                 rdrImage.Read()
                 Dim NewestTagID As Object = rdrImage.GetValue(0)
+                rdrImage.Close()
 
                 'Insert the new tag into junction by ID
                 Dim addShopTag As New OleDbCommand(insertCmd, GridViewCon)
@@ -133,6 +138,7 @@ Public Class ShopDetails
 
             Next
         End If
+        GridViewCon.Close()
 
     End Sub
 

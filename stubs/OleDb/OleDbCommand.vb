@@ -88,20 +88,28 @@ Namespace Global.System.Data.OleDb
             Return command
         End Function
 
+        ' Each SQLite command is disposed after its run (a reader's, when the reader closes), so that
+        ' closing the connection releases the database file as OLE DB's Close does.
         Public Shadows Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(ToSqlite().ExecuteReader())
+            Return New OleDbDataReader(ExecuteDbDataReader(CommandBehavior.Default))
         End Function
 
         Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader
-            Return ToSqlite().ExecuteReader(behavior)
+            Using command As SqliteCommand = ToSqlite()
+                Return command.ExecuteReader(behavior)
+            End Using
         End Function
 
         Public Overrides Function ExecuteNonQuery() As Integer
-            Return ToSqlite().ExecuteNonQuery()
+            Using command As SqliteCommand = ToSqlite()
+                Return command.ExecuteNonQuery()
+            End Using
         End Function
 
         Public Overrides Function ExecuteScalar() As Object
-            Return ToSqlite().ExecuteScalar()
+            Using command As SqliteCommand = ToSqlite()
+                Return command.ExecuteScalar()
+            End Using
         End Function
     End Class
 

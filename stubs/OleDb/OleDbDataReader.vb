@@ -33,6 +33,10 @@ Namespace Global.System.Data.OleDb
             Return Inner.GetValue(ordinal)
         End Function
 
+        Public Sub Close()
+            Inner.Close()
+        End Sub
+
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return New DbEnumerator(Inner)
         End Function

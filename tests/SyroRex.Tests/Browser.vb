@@ -8,7 +8,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Uses the started site as a browser does: keeps cookies, follows redirects, and posts the
-''' current page's form back with its hidden fields, the given fields and files.
+''' current page's form back with its hidden fields, the given fields and files. After each page it
+''' checks that the site has let go of its database.
 ''' </summary>
 Public Class Browser
     Public Const Site As String = "http://127.0.0.1:8080/"
@@ -71,7 +72,15 @@ Public Class Browser
         Url = response.RequestMessage.RequestUri
         Html = response.Content.ReadAsStringAsync().Result
         Assert.True(response.IsSuccessStatusCode, Url.ToString() & " answered " & CInt(response.StatusCode) & ": " & Html)
+        Assert.True(DatabaseHandles() = 0, Url.ToString() & " left the database open")
         Return Html
+    End Function
+
+    ''' <summary>How many handles the site's server still holds on its database, once a page has answered.</summary>
+    Private Shared Function DatabaseHandles() As Integer
+        Return Process.GetProcessesByName("mono").Sum(
+            Function(server) IO.Directory.GetFiles("/proc/" & server.Id & "/fd").Count(
+                Function(fd) If(New IO.FileInfo(fd).LinkTarget, "").EndsWith("/Restaurants.sqlite")))
     End Function
 
     ''' <summary>Registers a new member, who is then signed in on EditProfile.aspx; returns the name.</summary>

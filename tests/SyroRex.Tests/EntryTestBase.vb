@@ -24,7 +24,8 @@ Public MustInherit Class EntryTestBase
 
     ''' <summary>
     ''' Tags "Other" with a new tag, then "Tagged" with that tag checked and two new ones: the
-    ''' list by each new tag shows "Tagged" only, the one by the checked tag both.
+    ''' list by each new tag shows "Tagged" only, the one by the checked tag both. Then "Other"
+    ''' with a checked tag alone.
     ''' </summary>
     Protected Sub AssertTagging(ByVal details As String, ByVal button As String, ByVal list As String, ByVal tagged As String, ByVal other As String)
         Member.Open(details & "?ID=" & other)
@@ -40,5 +41,11 @@ Public MustInherit Class EntryTestBase
         Assert.Contains("Tagged " & Stem, both)
         Assert.Contains("Other " & Stem, both)
         Assert.Contains("Tag=two" & Stem & """>two" & Stem & "</a>", Member.Html)
+
+        ' A checked tag is saved with no new ones typed, too.
+        Member.Open(details & "?ID=" & other)
+        box = Member.CheckBox("two" & Stem)
+        Member.Post({{button, "Tag"}, {box(0), box(1)}})
+        Assert.Contains("Other " & Stem, Listed(list & "?Tag=two" & Stem, details))
     End Sub
 End Class
