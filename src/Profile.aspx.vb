@@ -5,9 +5,9 @@ Public Partial Class Profile
         ' The edit button appears only when the requested UserName matches the signed-in member's
         ' name.
         If Request.Params("UserName") = User.Identity.Name Then
-            btn_EditProfile.Visible = "True"
+            btn_EditProfile.Visible = True
         Else
-            btn_EditProfile.Visible = "False"
+            btn_EditProfile.Visible = False
         End If
     End Sub
 
