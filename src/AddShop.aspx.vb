@@ -17,22 +17,16 @@ Public Class AddShop
 
     Protected Sub btn_AddShop_Click(sender As Object, e As EventArgs) Handles btn_AddShop.Click
 
-        Dim File_Name As Guid = New Guid()
-
         ' A new GUID per submit keeps uploaded photo names from colliding.
-        File_Name = System.Guid.NewGuid()
+        Dim photoGuid As Guid = Guid.NewGuid()
 
-        Dim Picture As String = File_Name.ToString & ".jpg"
+        Dim Picture As String = photoGuid.ToString & ".jpg"
 
         If f_Photo.HasFile Then
             f_Photo.SaveAs(Request.MapPath("~/Pictures") & "/" & Picture)
         End If
 
-        Dim decryptedConnString As System.Configuration.ConnectionStringSettings
-        decryptedConnString = ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants")
-
-
-        Dim connection As OleDbConnection = New OleDbConnection(decryptedConnString.ConnectionString)
+        Dim connection As OleDbConnection = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
         Dim sql As String = "Insert into Shops(ShopName,PostCode,Description,Photo,Rating,LastReviewDate,URL,UserName) Values (@f1,@f2,@f3,@f4,@f5,@f6,@f7,@f8)"
         Dim insert_cmd As OleDbCommand = New OleDbCommand(sql, connection)
         insert_cmd.CommandType = CommandType.Text
