@@ -13,8 +13,7 @@ Public Class AddRecipe
 
     Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim cmd As OleDbCommand
-        Dim photoGuid As New Guid
-        photoGuid = Guid.NewGuid()
+        Dim photoGuid As Guid = Guid.NewGuid()
         ' A fresh GUID names each upload so photos never overwrite one another, and the same name
         ' is stored with the recipe below.
         Dim bilde As String = (photoGuid.ToString + ".jpg")

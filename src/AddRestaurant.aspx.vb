@@ -35,13 +35,11 @@ Public Class AddRestaurant
         End If
         connr.Close()
 
-        Dim Guid As New Guid()
-
         ' One GUID names both uploads, so a restaurant's photo and menu share a stem and differ
         ' only by extension, e.g. <guid>.jpg and <guid>.pdf.
-        Guid = Guid.NewGuid()
-        Dim URLtoPhoto As String = Guid.ToString() + ".jpg"
-        Dim URLtoMenu As String = Guid.ToString() + ".pdf"
+        Dim fileGuid As Guid = Guid.NewGuid()
+        Dim URLtoPhoto As String = fileGuid.ToString() + ".jpg"
+        Dim URLtoMenu As String = fileGuid.ToString() + ".pdf"
 
         If f_Picture.HasFile Then
             f_Picture.SaveAs(Request.MapPath("~/Pictures") + "/" + URLtoPhoto)

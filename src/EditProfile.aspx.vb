@@ -61,9 +61,7 @@ Public Class EditProfile
         If (f_Picture.HasFile) Then
 
             ' A fresh GUID name keeps uploads from overwriting each other's files.
-            Dim aGuid As New Guid
-            aGuid = Guid.NewGuid
-            fname = aGuid.ToString + ".jpg"
+            fname = Guid.NewGuid.ToString + ".jpg"
             f_Picture.SaveAs(Request.MapPath("~/Pictures") + "/" + fname)
 
         End If

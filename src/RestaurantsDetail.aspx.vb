@@ -52,11 +52,9 @@ Public Class RestaurantsDetail
     End Sub
 
     Protected Sub btn_SubmitComment_Click(sender As Object, e As EventArgs) Handles btn_SubmitComment.Click
-        Dim Guid As New Guid()
-
-        Guid = Guid.NewGuid()
-        Dim URLtoPhoto As String = Guid.ToString() + ".jpg"
-        Dim URLtoMenu As String = Guid.ToString() + ".pdf"
+        Dim fileGuid As Guid = Guid.NewGuid()
+        Dim URLtoPhoto As String = fileGuid.ToString() + ".jpg"
+        Dim URLtoMenu As String = fileGuid.ToString() + ".pdf"
 
         If f_Picture.HasFile Then
             f_Picture.SaveAs(Request.MapPath("~/Pictures") + "/" + URLtoPhoto)

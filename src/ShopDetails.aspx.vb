@@ -34,14 +34,7 @@ Public Class ShopDetails
     Protected Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
         '/* Picture Handling */
-        Dim myGUID As New Guid
-        myGUID = Guid.NewGuid
-
-        Dim myGUIDString As String
-        myGUIDString = myGUID.ToString
-
-        Dim myImageName As String
-        myImageName = myGUIDString & ".jpg"
+        Dim myImageName As String = Guid.NewGuid.ToString & ".jpg"
 
         If f_Picture.HasFile Then
             f_Picture.SaveAs(Request.MapPath("~/Pictures") & "/" & myImageName)
