@@ -1,4 +1,3 @@
-Imports System.Runtime.CompilerServices
 Imports System.Data.OleDb
 Imports System.Configuration
 Public Class ShopDetails
@@ -10,23 +9,23 @@ Public Class ShopDetails
                 Response.Redirect("ShopList.aspx")
             End If
 
-            Dim GridViewCon As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
-            Dim cmSelect1 = New OleDbCommand("SELECT * FROM ShopCommentsView WHERE [Shop_fkID]=@f1", GridViewCon)
-            cmSelect1.CommandType = CommandType.Text
-            cmSelect1.Parameters.AddWithValue("@f1", Request.Params("ID"))
+            Dim conn As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
+            Dim selectComments = New OleDbCommand("SELECT * FROM ShopCommentsView WHERE [Shop_fkID]=@f1", conn)
+            selectComments.CommandType = CommandType.Text
+            selectComments.Parameters.AddWithValue("@f1", Request.Params("ID"))
 
-            GridViewCon.Open()
-            Dim rdrImage As OleDbDataReader = cmSelect1.ExecuteReader
-            GridView2.DataSource = rdrImage
+            conn.Open()
+            Dim reader As OleDbDataReader = selectComments.ExecuteReader
+            GridView2.DataSource = reader
             GridView2.DataBind()
-            rdrImage.Close()
+            reader.Close()
 
-            Dim insertCmd As New OleDb.OleDbCommand("INSERT INTO ShopsViewed(Viewer, Shop_fkID) VALUES (@f1,@f2)", GridViewCon)
+            Dim insertCmd As New OleDb.OleDbCommand("INSERT INTO ShopsViewed(Viewer, Shop_fkID) VALUES (@f1,@f2)", conn)
             insertCmd.CommandType = CommandType.Text
             insertCmd.Parameters.AddWithValue("@f1", User.Identity.Name)
             insertCmd.Parameters.AddWithValue("@f2", Request.Params("ID"))
             insertCmd.ExecuteNonQuery()
-            GridViewCon.Close()
+            conn.Close()
         End If
 
     End Sub
@@ -40,9 +39,9 @@ Public Class ShopDetails
             f_Picture.SaveAs(Request.MapPath("~/Pictures") & "/" & myImageName)
         End If
 
-        Dim GridViewCon As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
+        Dim conn As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
 
-        Dim insertCmd As New OleDb.OleDbCommand("Insert into ShopComments([UserName],[Comment_title],[Comment],[Glutenfree_rating],[Photo],[Price],[Availability],[Range],[Shop_fkID]) Values (@f1,@f2,@f3,@f4,@f5,@f6,@f7,@f8,@f9)", GridViewCon)
+        Dim insertCmd As New OleDb.OleDbCommand("Insert into ShopComments([UserName],[Comment_title],[Comment],[Glutenfree_rating],[Photo],[Price],[Availability],[Range],[Shop_fkID]) Values (@f1,@f2,@f3,@f4,@f5,@f6,@f7,@f8,@f9)", conn)
         insertCmd.CommandType = CommandType.Text
         insertCmd.Parameters.AddWithValue("@f1", User.Identity.Name)
         insertCmd.Parameters.AddWithValue("@f2", tb_CommentTitle.Text)
@@ -54,19 +53,19 @@ Public Class ShopDetails
         insertCmd.Parameters.AddWithValue("@f8", rbl_Range.SelectedValue)
         insertCmd.Parameters.AddWithValue("@f9", Request.Params("ID"))
 
-        GridViewCon.Open()
+        conn.Open()
         insertCmd.ExecuteNonQuery()
 
         'Refresh Gridview
-        Dim cmSelect1 = New OleDbCommand("SELECT * FROM ShopCommentsView WHERE Shop_fkID=@f1", GridViewCon)
-        cmSelect1.CommandType = CommandType.Text
-        cmSelect1.Parameters.AddWithValue("@f1", Request.Params("ID"))
+        Dim selectComments = New OleDbCommand("SELECT * FROM ShopCommentsView WHERE Shop_fkID=@f1", conn)
+        selectComments.CommandType = CommandType.Text
+        selectComments.Parameters.AddWithValue("@f1", Request.Params("ID"))
 
-        Dim rdrImage As OleDbDataReader = cmSelect1.ExecuteReader
-        GridView2.DataSource = rdrImage
+        Dim reader As OleDbDataReader = selectComments.ExecuteReader
+        GridView2.DataSource = reader
         GridView2.DataBind()
-        rdrImage.Close()
-        GridViewCon.Close()
+        reader.Close()
+        conn.Close()
 
         'Reset
         tb_Comment.Text = ""
@@ -80,17 +79,17 @@ Public Class ShopDetails
 
     Protected Sub btn_TagShop_Click(sender As Object, e As EventArgs) Handles btn_TagShop.Click
 
-        Dim GridViewCon As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
-        Dim insertCmd As String = "INSERT INTO ShopTagJunction([Shop_fkID],[Tag_fkID]) VALUES (@f1,@f2) "
+        Dim conn As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionStringRestaurants").ConnectionString)
+        Dim insertJunctionSql As String = "INSERT INTO ShopTagJunction([Shop_fkID],[Tag_fkID]) VALUES (@f1,@f2) "
 
-        GridViewCon.Open()
+        conn.Open()
 
         'Insertion of existing tags
         For Each item As ListItem In cbl_ShopTag.Items
             Dim addShopTag As OleDbCommand
 
             If item.Selected = True Then
-                addShopTag = New OleDbCommand(insertCmd, GridViewCon)
+                addShopTag = New OleDbCommand(insertJunctionSql, conn)
                 addShopTag.CommandType = CommandType.Text
                 addShopTag.Parameters.AddWithValue("@f1", Request.Params("ID"))
                 addShopTag.Parameters.AddWithValue("@f2", item.Value)
@@ -107,21 +106,21 @@ Public Class ShopDetails
             'Make & insert tag
             For Each newTag As String In arr_newTags
 
-                Dim insertCmd_NEW As String = "INSERT into Tags([Tag]) VALUES(@f1)"
-                Dim addTag As New OleDb.OleDbCommand(insertCmd_NEW, GridViewCon)
+                Dim insertTagSql As String = "INSERT into Tags([Tag]) VALUES(@f1)"
+                Dim addTag As New OleDb.OleDbCommand(insertTagSql, conn)
                 addTag.CommandType = CommandType.Text
                 addTag.Parameters.AddWithValue("@f1", newTag)
                 addTag.ExecuteNonQuery()
 
                 'Retrieve the ID of the new tag
-                Dim sConn = New OleDbCommand("SELECT TOP 1 ID from Tags ORDER BY ID DESC", GridViewCon)
-                Dim rdrImage As OleDbDataReader = sConn.ExecuteReader
-                rdrImage.Read()
-                Dim NewestTagID As Object = rdrImage.GetValue(0)
-                rdrImage.Close()
+                Dim selectNewestTag = New OleDbCommand("SELECT TOP 1 ID from Tags ORDER BY ID DESC", conn)
+                Dim reader As OleDbDataReader = selectNewestTag.ExecuteReader
+                reader.Read()
+                Dim NewestTagID As Object = reader.GetValue(0)
+                reader.Close()
 
                 'Insert the new tag into junction by ID
-                Dim addShopTag As New OleDbCommand(insertCmd, GridViewCon)
+                Dim addShopTag As New OleDbCommand(insertJunctionSql, conn)
                 addShopTag.CommandType = CommandType.Text
                 addShopTag.Parameters.AddWithValue("@f1", Request.Params("ID"))
                 addShopTag.Parameters.AddWithValue("@f2", NewestTagID)
@@ -131,7 +130,7 @@ Public Class ShopDetails
 
             Next
         End If
-        GridViewCon.Close()
+        conn.Close()
 
     End Sub
 
