@@ -11,15 +11,15 @@ Public Partial Class Forum
             Dim strSQL2 As String = "SELECT * FROM ForumView"
             Dim cmd2 As New OleDb.OleDbCommand(strSQL2, conn)
             cmd2.CommandType = Data.CommandType.Text
-            Dim ds As OleDb.OleDbDataReader
+            Dim reader As OleDb.OleDbDataReader
 
             conn.Open()
-            ds = cmd2.ExecuteReader()
+            reader = cmd2.ExecuteReader()
             ' A data reader is forward-only, so DataBind must consume it while the connection is
             ' still open.
-            GridView1.DataSource = ds
+            GridView1.DataSource = reader
             GridView1.DataBind()
-            ds.Close()
+            reader.Close()
             conn.Close()
         End If
     End Sub
@@ -37,7 +37,7 @@ Public Partial Class Forum
         cmd.Parameters.AddWithValue("@f2", tb_Comment.Text)
         ' Posts are attributed to the signed-in name, never to anything typed into the form.
         cmd.Parameters.AddWithValue("@f3", User.Identity.Name)
-        Dim ds As OleDb.OleDbDataReader
+        Dim reader As OleDb.OleDbDataReader
 
         conn.Open()
         cmd.ExecuteNonQuery()
@@ -47,10 +47,10 @@ Public Partial Class Forum
         Dim cmd2 As New OleDb.OleDbCommand(strSQL2, conn)
         cmd2.CommandType = Data.CommandType.Text
         ' Requerying after the insert makes the new post appear in this same response.
-        ds = cmd2.ExecuteReader()
-        GridView1.DataSource = ds
+        reader = cmd2.ExecuteReader()
+        GridView1.DataSource = reader
         GridView1.DataBind()
-        ds.Close()
+        reader.Close()
         conn.Close()
 
         ' The boxes are cleared after posting so they are ready for the next topic.
