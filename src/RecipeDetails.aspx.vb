@@ -109,11 +109,10 @@ Public Class RecipeDetails
         Else
 
             'Brukeren velger å skrive en ny tag (eller flere tagger atskilt med komma)
-            Dim splitTags As String = tb_tags.Text
             Dim mySplittedString As String()
             ' Pieces are not trimmed, so "rice, corn" stores "rice" and " corn", and ",," yields
             ' empty tags.
-            mySplittedString = splitTags.Split(",")
+            mySplittedString = tb_tags.Text.Split(","c)
 
             For Each tag As String In mySplittedString
                 'Legge til ny tag i TagsRecipe

@@ -162,7 +162,7 @@ Public Class RestaurantsDetail
             Dim dr_o As OleDbDataReader
             dr_o = getCmd.ExecuteReader()
             dr_o.Read()
-            Dim ob = dr_o.GetValue(0)
+            Dim newestTagID = dr_o.GetValue(0)
             dr_o.Close()
 
             'Create the new junction
@@ -170,7 +170,7 @@ Public Class RestaurantsDetail
             command_junc_enterd = New OleDbCommand(insert_q_junc, conn_tags)
             command_junc_enterd.CommandType = CommandType.Text
             command_junc_enterd.Parameters.AddWithValue("@f1", Request.Params("ID"))
-            command_junc_enterd.Parameters.AddWithValue("@f2", ob)
+            command_junc_enterd.Parameters.AddWithValue("@f2", newestTagID)
             command_junc_enterd.ExecuteNonQuery()
             tb_tags.Text = ""
 
