@@ -1,5 +1,5 @@
 ' Stand-in for the Windows-only OLE DB provider: the factory that SqlDataSource controls with
-' ProviderName="System.Data.OleDb" get (Web.config registers it), and its data adapter.
+' ProviderName="SyroRex.OleDb" get (Web.config registers it), and its data adapter.
 Imports System.Data.Common
 Imports Mono.Data.Sqlite
 
